@@ -111,12 +111,19 @@ Public Class FrmBetDetail
         End Try
     End Sub
     Public Sub FindBarcode(BarcodeLastDigits As String)
+        DgvBetDetail.ClearSelection()
         If BarcodeLastDigits = "" Then
-
+            Exit Sub
         End If
+        For Each Row As DataGridViewRow In DgvBetDetail.Rows
+            If Row.Cells(1).Value IsNot Nothing AndAlso Row.Cells(1).Value.ToString.EndsWith(BarcodeLastDigits) Then
+                Row.Selected = True
+                Exit Sub
+            End If
+        Next
     End Sub
 
-    Private Sub BtnView_Click(sender As Object, e As EventArgs) Handles BtnView.Click
+    Private Sub BtnView_Click(sender As Object, e As EventArgs) Handles BtnView.Click, BtnRefreshFromServer.Click
         ' The button stays off while the server call runs on the UI thread.
         BtnView.Enabled = False
         BetDetail()
@@ -225,10 +232,10 @@ Public Class FrmBetDetail
 
         If Response Is Nothing Then Return False
         If Response.Length > 0 Then
-            ' Three entries insert two rows at index 0, and one entry inserts one row. Each row i
+            ' Each entry inserts one row at index 0, ahead of the grid's empty new row. Each row i
             ' then gets Response(i).
             If Response.Length > 1 Then
-                DgvBetDetail.Rows.Insert(LBound(Response), Response.Length - 1)
+                DgvBetDetail.Rows.Insert(LBound(Response), Response.Length)
             Else
                 DgvBetDetail.Rows.Insert(LBound(Response), Response.Length)
             End If

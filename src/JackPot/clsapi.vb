@@ -943,6 +943,7 @@ Public Class ClsAPI
                         BarcodeApiResponse(j - 1).Status = "Y"
                     End If
                     If items.SelectToken("is_claimed").ToString = "1" Then
+                        BarcodeApiResponse(j - 1).IsClaimed = "Y"
                     End If
                     j += 1
                 ElseIf TypeOfBet = "Cancel" And
@@ -962,6 +963,7 @@ Public Class ClsAPI
                         BarcodeApiResponse(j - 1).Status = "Y"
                     End If
                     If items.SelectToken("is_claimed").ToString = "1" Then
+                        BarcodeApiResponse(j - 1).IsClaimed = "Y"
                     End If
                     j += 1
                 End If
