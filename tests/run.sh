@@ -3,11 +3,13 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build tests/App.Tests/App.Tests.vbproj
+dotnet build tests/JackPot.Tests/JackPot.Tests.csproj
 export MONO_IOMAP=all
-# The runner goes beside the tests: the printing code finds its templates beside the program that runs.
-bin=tests/App.Tests/bin/Debug/net48
-cp "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/* "$bin"/
-# A draw every 4 seconds (tests/App.Tests/Bookings.vb counts on it).
+# Each runner goes beside its tests: the printing code finds its templates beside the program that runs.
+for bin in tests/App.Tests/bin/Debug/net48 tests/JackPot.Tests/bin/Debug/net48; do
+    cp "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/* "$bin"/
+done
+# A draw every 4 seconds (the tests' Bookings count on it).
 python3 stubs/gameserver/server.py --port 8765 --interval 4 &
 server=$!
 trap 'kill $server' EXIT
@@ -15,6 +17,11 @@ export http_proxy=http://127.0.0.1:8765
 log=$(mktemp)
 status=0
 # -noreset: Xvfb must not reset when a program that a test started closes the last connection.
-xvfb-run -a -s "-noreset -screen 0 1024x768x24" mono "$bin/xunit.console.exe" "$bin/App.Tests.dll" -parallel none 2>&1 | tee "$log" || status=$?
+xvfb-run -a -s "-noreset -screen 0 1024x768x24" bash -c '
+    status=0
+    for tests in tests/App.Tests/bin/Debug/net48/App.Tests.dll tests/JackPot.Tests/bin/Debug/net48/JackPot.Tests.dll; do
+        mono "$(dirname "$tests")/xunit.console.exe" "$tests" -parallel none || status=1
+    done
+    exit $status' 2>&1 | tee "$log" || status=$?
 awk '/Total:/ { gsub(",", ""); total += $3; failed += $7 + $5 } END { print "tests: " total - failed " passed, " failed " failed" }' "$log"
 exit $status
