@@ -47,8 +47,10 @@ Public Class FrmBetDetailTests
         Assert.DoesNotContain(Booked.Winner, Listed())
         Find("CbBetTypes").Text = "Wining"
         CType(Find("BtnRefreshFromServer"), Button).PerformClick()
+        Dim Won() As ClsAPI.StructBarcode = Nothing
+        Assert.True(New ClsAPI().Barcode(ClsAPI.TypeOfBets.Wining, Won))
+        Assert.Equal(Won.Select(Function(b) b.Barcode), Listed().Where(Function(b) b IsNot Nothing))
         Assert.Contains(Booked.Winner, Listed())
-        Assert.DoesNotContain(Booked.Pending, Listed())
     End Sub
 
     <Fact>
