@@ -27,6 +27,13 @@ Public Class Form1Tests
     End Function
 
     ''' <summary>
+    ''' The five cards on the table, each as suit * 100 + rank.
+    ''' </summary>
+    Private Function Hand() As List(Of Integer)
+        Return Enumerable.Range(1, 5).Select(Function(i) CInt(Cards("coul")(i) * 100 + Cards("cart")(i))).ToList()
+    End Function
+
+    ''' <summary>
     ''' Bets, deals, then replaces the dealt hand with the given ranks (1..13) and suits (1..4) and plays it out.
     ''' </summary>
     Private Sub PlayHand(Bet As String, Ranks As Integer(), Suits As Integer())
@@ -43,7 +50,7 @@ Public Class Form1Tests
     Public Sub DealShowsFiveDistinctCardsAndTheThrowButtons()
         Find("TextBox1").Text = "10"
         Press("Button1")
-        Dim Dealt = Enumerable.Range(1, 5).Select(Function(i) Cards("coul")(i) * 100 + Cards("cart")(i)).ToList()
+        Dim Dealt = Hand()
         Assert.Equal(5, Dealt.Distinct().Count())
         Assert.All(Enumerable.Range(1, 5), Sub(i) Assert.InRange(CInt(Cards("cart")(i)), 1, 13))
         Assert.All({"Button4", "Button5", "Button6", "Button7", "Button8"}, Sub(b) Assert.True(Find(b).Visible))
@@ -54,11 +61,11 @@ Public Class Form1Tests
     Public Sub ThrownCardIsRedrawnAndTheOthersStay()
         Find("TextBox1").Text = "10"
         Press("Button1")
-        Dim Before = Enumerable.Range(1, 5).Select(Function(i) Cards("coul")(i) * 100 + Cards("cart")(i)).ToList()
+        Dim Before = Hand()
         Press("Button4")
         Assert.Same(CType(Find("PictureBox6"), PictureBox).Image, CType(Find("PictureBox1"), PictureBox).Image)
         Press("Button1")
-        Dim After = Enumerable.Range(1, 5).Select(Function(i) Cards("coul")(i) * 100 + Cards("cart")(i)).ToList()
+        Dim After = Hand()
         Assert.NotEqual(Before(0), After(0))
         Assert.Equal(Before.Skip(1), After.Skip(1))
         Assert.False(Find("Button4").Visible)
