@@ -9,10 +9,16 @@ export MONO_IOMAP=all
 for bin in tests/App.Tests/bin/Debug/net48 tests/JackPot.Tests/bin/Debug/net48; do
     cp "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/* "$bin"/
 done
-# A draw every 4 seconds (the tests' Bookings count on it).
-python3 stubs/gameserver/server.py --port 8765 --interval 4 &
+# A draw every 4 seconds (the tests' Bookings count on it), and a day of more than 150 results.
+python3 stubs/gameserver/server.py --port 8765 --interval 4 --history 160 &
 server=$!
 trap 'kill $server' EXIT
+# The clients speak https: Mono trusts the certificate that the stand-in makes on its first start once it is in
+# Mono's user trust folder, named by its subject hash.
+until [ -f stubs/gameserver/tls/cert.pem ]; do kill -0 $server; sleep 0.2; done
+trust=${XDG_CONFIG_HOME:-$HOME/.config}/.mono/new-certs/Trust
+mkdir -p "$trust"
+cp stubs/gameserver/tls/cert.pem "$trust/$(openssl x509 -noout -subject_hash -in stubs/gameserver/tls/cert.pem).0"
 export http_proxy=http://127.0.0.1:8765
 log=$(mktemp)
 status=0

@@ -139,7 +139,7 @@ Public Class Form1
 
         ' Tirage des cartes aléatoire , attribution variables CART,COUL
         mise = Val(TextBox1.Text)
-        If mise > somme Then
+        If mise > somme Or mise < 0 Then
             MsgBox("Mise impossible: le jeu continue avec une mise à 0")
             mise = 0
             TextBox1.Text = "0"

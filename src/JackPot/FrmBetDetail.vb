@@ -218,7 +218,7 @@ Public Class FrmBetDetail
     End Sub
 
     Private Sub DgvBetDetail_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DgvBetDetail.CellClick
-        If e.ColumnIndex = 1 Then
+        If e.ColumnIndex = 1 And e.RowIndex >= 0 Then
             lbMsg.Text = DgvBetDetail(e.ColumnIndex, e.RowIndex).Value
         End If
     End Sub

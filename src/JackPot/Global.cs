@@ -8,7 +8,7 @@ namespace JACKPOT
         /// <summary>
         /// The same server as ClsAPI's API_DOMAIN.
         /// </summary>
-        public static string APIURL = "http://api-view.example/api/";
+        public static string APIURL = "https://api-view.example/api/";
         public static string _GlobalUserId;
         /// <summary>
         /// The user id under its other name: both read and write _GlobalUserId.

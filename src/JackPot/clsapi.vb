@@ -75,7 +75,7 @@ Public Class ClsAPI
         Dim OperatorBalance As Double
     End Structure
 
-    Private ReadOnly API_DOMAIN As String = "http://api-view.example/api/"
+    Private ReadOnly API_DOMAIN As String = "https://api-view.example/api/"
     Private Prp_LastError As String
     Private API_Reponse_Valid As Boolean
 
@@ -110,12 +110,14 @@ Public Class ClsAPI
                 Dim response As HttpWebResponse = CType(request.GetResponse(), HttpWebResponse)
                 If response.StatusCode <> HttpStatusCode.OK Then
                     Prp_LastError = "HTTP " & HTTPMethod.ToString.Replace("_", " ") & " Requst Failed, HTTP Response Code: " & response.StatusCode
+                    response.Close()
                     Return Prp_LastError
                 End If
 
                 Dim sr As StreamReader = New StreamReader(response.GetResponseStream)
 
                 CallAPI = sr.ReadToEnd
+                response.Close()
                 If CallAPI = "" Then
                     Prp_LastError = "HTTP " & HTTPMethod.ToString.Replace("_", " ") & " Requst Failed, HTTP Response Data is Empty"
                     Return Prp_LastError
@@ -152,12 +154,14 @@ Public Class ClsAPI
 
                 If response.StatusCode <> HttpStatusCode.OK Then
                     Prp_LastError = "HTTP " & HTTPMethod.ToString.Replace("_", " ") & " Requst Failed, HTTP Response Code: " & response.StatusCode
+                    response.Close()
                     Return Prp_LastError
                 End If
 
                 Dim sr As StreamReader = New StreamReader(response.GetResponseStream)
 
                 CallAPI = Trim(sr.ReadToEnd)
+                response.Close()
 
                 If CallAPI = "" Then
                     Prp_LastError = "HTTP " & HTTPMethod.ToString.Replace("_", " ") & " Requst Failed, HTTP Response Data is Empty"
@@ -325,7 +329,6 @@ Public Class ClsAPI
                 Return False
             Else
                 Timestamp = 3 + CULng(JSON.SelectToken("unix_time"))
-                Timestamp = (DateTime.UtcNow - New DateTime(1970, 1, 1, 0, 0, 0)).TotalSeconds
                 Return True
             End If
         Else
@@ -339,7 +342,7 @@ Public Class ClsAPI
         Dim AppId As String = "YOUR_APP_ID"
 
 
-        Dim userdetail_endpoint As String = "http://api-portal.example/api/getuserdetails.php"
+        Dim userdetail_endpoint As String = "https://api-portal.example/api/getuserdetails.php"
         Dim parameters As String = "appid=" & AppId & "&token=" & TerminalId & "&terminalsessid=" & TerminalSessID
 
         Dim API_Response As String
@@ -483,7 +486,7 @@ Public Class ClsAPI
             API_Response = CallAPI(API_DOMAIN & Setmanualresultaddedendpoint, HTTP_Methods.GET_Method, parameters)
 
 
-            Return True
+            Return Validate_API_Response(API_Response, JObject.Parse(API_Response))
 
 
         Catch ex As JsonReaderException
@@ -502,7 +505,7 @@ Public Class ClsAPI
         Dim appliURLncationType As String = "application/x-www-form-urlencoded"
         Dim LoginToken As String = "YOUR_LOGIN_TOKEN"
         Dim DeviceID As String = "YOUR_DEVICE_ID"
-        Dim endpoint As String = "http://www.games-hub.example/api/LoginAPI.php"
+        Dim endpoint As String = "https://www.games-hub.example/api/LoginAPI.php"
 
         Dim parameters As String
 
@@ -533,6 +536,7 @@ Public Class ClsAPI
             Dim sr As StreamReader = New StreamReader(response.GetResponseStream)
 
             Dim result As String = sr.ReadToEnd
+            response.Close()
 
             If result.Contains("error") Then
                 If result.Contains("User already logged In") Then
@@ -614,7 +618,7 @@ Public Class ClsAPI
         Dim appliURLncationType As String = "application/x-www-form-urlencoded"
         Dim LoginToken As String = "YOUR_LIFETIME_LOGIN_TOKEN"
         Dim DeviceID As String
-        Dim endpoint As String = "http://www.games-hub.example/api/LoginAPILifetime.php"
+        Dim endpoint As String = "https://www.games-hub.example/api/LoginAPILifetime.php"
 
         Dim parameters As String
 
@@ -643,6 +647,7 @@ Public Class ClsAPI
             Dim sr As StreamReader = New StreamReader(response.GetResponseStream)
 
             Dim result As String = sr.ReadToEnd
+            response.Close()
 
             If result.Contains("error") Then
                 Prp_LastError = "Failed to life time login!" & vbNewLine & result
@@ -681,7 +686,7 @@ Public Class ClsAPI
         Dim success As Boolean = False
         Dim TerminalId As String = "YOUR_TERMINAL_ID"
         Dim AppId As String = "YOUR_APP_ID"
-        Dim endpoint As String = "http://api-portal.example/api/getcurrentslot.php"
+        Dim endpoint As String = "https://api-portal.example/api/getcurrentslot.php"
 
         Dim parameters As String = "appid=" & AppId & "&token=" & TerminalId & "&terminalsessid=" & TerminalSessID
 
@@ -776,7 +781,7 @@ Public Class ClsAPI
 
                 Dim i As Integer = 0
                 ResultLists = Nothing
-                ReDim ResultLists(149)
+                ReDim ResultLists(data.Count - 1)
                 For Each items As JToken In data
                     Dim RowNumber As Integer = i Mod 2
 
@@ -1177,7 +1182,7 @@ Public Class ClsAPI
         Dim userAgent As String = "JackPot/1.0"
         Dim appliURLncationType As String = "application/x-www-form-urlencoded"
         Dim GameToken As String = "YOUR_GAME_TOKEN"
-        Dim endpoint As String = "http://www.games-hub.example/api/GameListAPI.php"
+        Dim endpoint As String = "https://www.games-hub.example/api/GameListAPI.php"
         Dim parameters As String
 
         parameters = "GameToken=" & GameToken
@@ -1204,6 +1209,7 @@ Public Class ClsAPI
             Dim sr As StreamReader = New StreamReader(response.GetResponseStream)
 
             Dim result As String = sr.ReadToEnd
+            response.Close()
 
             If result.Contains("error") Then
                 Prp_LastError = "Failed to Game List API!" & vbNewLine & result
@@ -1391,7 +1397,7 @@ Public Class ClsAPI
         Dim TerminalId As String = "YOUR_TERMINAL_ID"
         Dim AppId As String = "YOUR_APP_ID"
 
-        Dim tsnsearch_endpoint As String = "http://api-portal.example/api/tsnsearch.php"
+        Dim tsnsearch_endpoint As String = "https://api-portal.example/api/tsnsearch.php"
         Dim parameters As String = "appid=" & AppId & "&token=" & TerminalId & "&terminalsessid=" & TerminalSessID & "&tsninp=" & tsninp
 
 

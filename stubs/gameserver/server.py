@@ -2,20 +2,24 @@
 """Stand-in for the JackPot game server, which can't be had here.
 
 It answers for api-view.example, api-portal.example and www.games-hub.example on one loopback port. The clients
-reach it through the http_proxy setting, so each request names its host in an absolute URI. Retailers and games
-come from data.json beside this file. Balances, logins, tickets, claims and cancellations live in memory until
-the server stops. Every answer is computed from the request and that state.
+reach it through the http_proxy setting: each https request opens a tunnel (CONNECT), in which the stand-in ends
+the TLS itself; a plain-http request is refused. Its certificate, made with openssl on the first start, is
+tls/cert.pem beside this file: Mono's clients trust it once it is in Mono's user trust folder (see the README).
+Retailers and games come from data.json beside this file. Balances, logins, tickets, claims and cancellations live
+in memory until the server stops. Every answer is computed from the request and that state.
 
 A draw falls on each whole multiple of --interval seconds of the Unix clock, and a draw time's id is that Unix
-time. Draws are made for the draw times that passed since the server started. Each result is a number 00..99
-with a multiplier, from a generator seeded with the draw time.
+time. Draws are made for the draw times that passed since the server started, and for --history draw times before
+that. Each result is a number 00..99 with a multiplier, from a generator seeded with the draw time.
 
-    python3 stubs/gameserver/server.py [--port 8765] [--interval 360]
+    python3 stubs/gameserver/server.py [--port 8765] [--interval 360] [--history 0]
 """
 import argparse
 import json
 import os
 import random
+import ssl
+import subprocess
 import threading
 import time
 from datetime import date, datetime
@@ -41,13 +45,13 @@ def day(ts):
 
 
 class Game:
-    def __init__(self, data, interval):
+    def __init__(self, data, interval, history):
         self.retailers = data["retailers"]
         for r in self.retailers:
             r["balance"] = float(r["balance"])
         self.games = data["games"]
         self.interval = interval
-        self.started = time.time()
+        self.started = time.time() - history * interval
         self.logged_in = set()
         self.lifetime_tokens = {}
         self.tickets = []
@@ -347,6 +351,22 @@ class Game:
 HOSTS = {"api-view.example": "api_", "api-portal.example": "portal_", "www.games-hub.example": "hub_"}
 
 
+def tls_context(folder):
+    """A server context with the stand-in's self-signed certificate for the HOSTS, made once in the folder. Its
+    name is its own, so that the certificates of two checkouts are trusted side by side."""
+    cert, key = os.path.join(folder, "cert.pem"), os.path.join(folder, "key.pem")
+    if not os.path.exists(cert):
+        os.makedirs(folder, exist_ok=True)
+        subprocess.run(["openssl", "req", "-x509", "-newkey", "rsa:2048", "-nodes", "-days", "3650",
+                        "-subj", "/CN=JackPot game-server stand-in %08x" % random.getrandbits(32),
+                        "-addext", "subjectAltName=" + ",".join("DNS:" + h for h in HOSTS),
+                        "-keyout", key, "-out", cert + ".new"], check=True, capture_output=True)
+        os.replace(cert + ".new", cert)
+    context = ssl.SSLContext(ssl.PROTOCOL_TLS_SERVER)
+    context.load_cert_chain(cert, key)
+    return context
+
+
 class Handler(BaseHTTPRequestHandler):
     protocol_version = "HTTP/1.1"
 
@@ -356,6 +376,10 @@ class Handler(BaseHTTPRequestHandler):
         body = self.rfile.read(int(self.headers.get("Content-Length") or 0)).decode("utf-8") if method == "POST" else ""
         fields = url.query + ("&" + body if "urlencoded" in self.headers.get("Content-Type", "") else "")
         q = {k: v[0] for k, v in parse_qs(fields, keep_blank_values=True).items()}
+        if not isinstance(self.connection, ssl.SSLSocket):
+            # The game server has no plain-http port: its servers answer only inside TLS.
+            self.reply(403, "https only")
+            return
         name = url.path.rsplit("/", 1)[-1]
         name = name[:-4] if name.endswith(".php") else name
         action = getattr(game, HOSTS.get(host, "-") + name, None) if url.path.startswith("/api/") else None
@@ -371,11 +395,21 @@ class Handler(BaseHTTPRequestHandler):
         self.send_response(code)
         self.send_header("Content-Type", "application/json")
         self.send_header("Content-Length", str(len(data)))
-        # One request a connection: the clients leave some responses unclosed.
-        self.send_header("Connection", "close")
+        # One request a plain connection. A tunnel stays open for the client's next requests until the client
+        # closes it: closing it first would reset what the client still sends, and with it the answer.
+        if not isinstance(self.connection, ssl.SSLSocket):
+            self.send_header("Connection", "close")
+            self.close_connection = True
         self.end_headers()
         self.wfile.write(data)
-        self.close_connection = True
+
+    def do_CONNECT(self):
+        # An https request: the tunnel's own requests follow on this connection, inside TLS, and name their host
+        # in the Host header.
+        self.send_response(200)
+        self.end_headers()
+        self.connection = tls.wrap_socket(self.connection, server_side=True)
+        self.rfile, self.wfile = self.connection.makefile("rb"), self.connection.makefile("wb")
 
     def do_GET(self):
         self.answer("GET")
@@ -391,8 +425,10 @@ if __name__ == "__main__":
     parser = argparse.ArgumentParser(description=__doc__.split("\n")[0])
     parser.add_argument("--port", type=int, default=8765)
     parser.add_argument("--interval", type=int, default=360, help="seconds between draws")
+    parser.add_argument("--history", type=int, default=0, help="draws already made when the server starts")
     parser.add_argument("--data", default=os.path.join(os.path.dirname(os.path.abspath(__file__)), "data.json"))
     args = parser.parse_args()
     with open(args.data) as f:
-        game = Game(json.load(f), args.interval)
+        game = Game(json.load(f), args.interval, args.history)
+    tls = tls_context(os.path.join(os.path.dirname(os.path.abspath(__file__)), "tls"))
     ThreadingHTTPServer(("127.0.0.1", args.port), Handler).serve_forever()

@@ -39,8 +39,10 @@ Public Class ClsAPITests
     <Fact>
     Public Sub GetTimeReadsTheServerClock()
         Timestamp = 0
+        Dim Before As Double = (Date.UtcNow - New Date(1970, 1, 1)).TotalSeconds
         Assert.True(Api.GetTime())
-        Assert.True(Timestamp > 0)
+        ' The server's unix_time, 3 seconds on; the stand-in's clock is this machine's.
+        Assert.InRange(CDbl(Timestamp), Before + 2, (Date.UtcNow - New Date(1970, 1, 1)).TotalSeconds + 3)
     End Sub
 
     <Fact>
@@ -102,6 +104,9 @@ Public Class ClsAPITests
         Dim List() As ClsAPI.StructResultList = Nothing
         Assert.True(Api.ResultList(List), Api.GetLastError)
         Assert.Matches("^\d\d$", List(0).datanumber)
+        ' tests/run.sh starts the stand-in with more than 150 draws made today: each one is listed.
+        Assert.True(ResultsCount > 150)
+        Assert.Equal(ResultsCount, List.Length)
         Assert.True(NextDrawTime > Api.GetUinxFromDateTime(Date.Now) - 1)
         Dim Results() As ClsAPI.StructResult = Nothing
         Assert.True(Api.Result(Format(Now, "yyyy-MM-dd"), Results), Api.GetLastError)

@@ -91,11 +91,12 @@ Public Class Form1Tests
         Assert.Equal(Sum, Find("Label4").Text)
     End Sub
 
-    <Fact>
-    Public Sub BetAboveTheSumIsPlayedAsZero()
+    <Theory>
+    <InlineData("500")>
+    <InlineData("-10")>
+    Public Sub BetAboveTheSumOrBelowZeroIsPlayedAsZero(Bet As String)
         Using Closer As New MessageBoxCloser
-            Find("TextBox1").Text = "500"
-            Press("Button1")
+            PlayHand(Bet, {2, 5, 7, 9, 12}, {1, 2, 3, 4, 1})
             Assert.Equal({"Mise impossible: le jeu continue avec une mise à 0"}, Closer.Texts)
         End Using
         Assert.Equal("0", Find("TextBox1").Text)

@@ -63,6 +63,17 @@ Public Class FrmBetDetailTests
     End Sub
 
     <Fact>
+    Public Sub ClickInTheBarcodeColumnShowsTheBarcode()
+        Dim Grid = CType(Find("DgvBetDetail"), DataGridView)
+        Dim Flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(DataGridView).GetMethod("OnCellClick", Flags).Invoke(Grid, {New DataGridViewCellEventArgs(1, 0)})
+        Assert.Equal(Listed()(0), Find("lbMsg").Text)
+        ' .NET's grid raises a click on the column header with row index -1; Mono's doesn't raise it.
+        GetType(FrmBetDetail).GetMethod("DgvBetDetail_CellClick", Flags).Invoke(Dialog, {Grid, New DataGridViewCellEventArgs(1, -1)})
+        Assert.Equal(Listed()(0), Find("lbMsg").Text)
+    End Sub
+
+    <Fact>
     Public Sub RePrintPrintsTheBetAgain()
         Dim Slip As String = Bookings.Printed(Sub() Assert.Empty(Press("BtnRePrint", "Current", Booked.Pending)))
         Assert.Contains("ShopID: 101", Slip)
