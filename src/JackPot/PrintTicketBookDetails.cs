@@ -377,10 +377,15 @@ namespace JACKPOT
             for (int dataRow = 0; dataRow < itemList.Count; dataRow++)
             {
                 // Descendants also reach nested properties. Their keys are dotted paths, and
-                // object or array values are replaced by null.
+                // object or array values are replaced by null and skipped: their own properties
+                // follow as entries.
                 foreach (var row in JObject.Parse(itemList[dataRow].ToString()).Descendants().OfType<JProperty>()
                                 .Select(p => new KeyValuePair<string, object>(p.Path, p.Value.Type == JTokenType.Object || p.Value.Type == JTokenType.Array ? null : p.Value)))
                 {
+                    if (row.Value == null)
+                    {
+                        continue;
+                    }
                     // The property path, which is the plain name for a top-level property, becomes
                     // the barcode id.
                     string bId = row.Key.ToString();

@@ -112,5 +112,8 @@ public class PrintTicketBookDetailsTests : IClassFixture<Bookings>
     {
         List<BarCode> barcodes = PrintTicketBookDetails.GetBarCode(Newtonsoft.Json.JsonConvert.DeserializeObject("[{\"12\":\"ABC\",\"13\":\"DEF\"}]"));
         Assert.Equal(new[] { "12=ABC", "13=DEF" }, barcodes.Select(b => b.bId + "=" + b.barCode));
+        // A nested object gives its own properties, under their paths.
+        barcodes = PrintTicketBookDetails.GetBarCode(Newtonsoft.Json.JsonConvert.DeserializeObject("[{\"12\":\"ABC\",\"more\":{\"13\":\"DEF\"}}]"));
+        Assert.Equal(new[] { "12=ABC", "more.13=DEF" }, barcodes.Select(b => b.bId + "=" + b.barCode));
     }
 }

@@ -147,7 +147,10 @@ namespace JACKPOT.DAL
                     response = (HttpWebResponse)request.GetResponse();
                     // The reply is read with Json.NET while the request was written with
                     // JavaScriptSerializer. Field names on these types must suit both.
-                    _ticket_book = JsonConvert.DeserializeObject<Ticket_BookDetails>(new StreamReader(response.GetResponseStream()).ReadToEnd());
+                    using (StreamReader reader = new StreamReader(response.GetResponseStream()))
+                    {
+                        _ticket_book = JsonConvert.DeserializeObject<Ticket_BookDetails>(reader.ReadToEnd());
+                    }
 
                 }
                 else
@@ -164,6 +167,7 @@ namespace JACKPOT.DAL
                 {
                     response = (HttpWebResponse)ex.Response;
                     MessageBox.Show("Some error occured: " + response.StatusCode.ToString());
+                    response.Close();
                 }
                 else
                 {
@@ -294,7 +298,7 @@ namespace JACKPOT.DAL
                         _GetResultByDateList = js.Deserialize<ResultBySessionDate>(Content);
                     }
                     // Unlike GetResultByDate there is no null check here. A null body or null data
-                    // throws, and the method returns an empty list without a dialog.
+                    // throws, and the method shows the error and returns an empty list.
                     for (int Index = 0; Index < _GetResultByDateList.data.Count(); Index++)
                     {
                         DataResult Item = _GetResultByDateList.data[Index];
@@ -302,9 +306,9 @@ namespace JACKPOT.DAL
                         string Multiple = "";
                         if (Item.data != null)
                         {
-                            // Same flattening as in GetResultByDate, but a throw here lands in the
-                            // empty catch. The caller then gets only the rows built before it,
-                            // with no message.
+                            // Same flattening as in GetResultByDate. A throw here lands in the
+                            // catch, which shows it. The caller then gets only the rows built
+                            // before it.
                             var properties = JObject.Parse(JArray.Parse(JsonConvert.SerializeObject(_GetResultByDateList.data[Index].data))[0]
                                    .ToString())
                                    .Descendants().OfType<JProperty>().Select(p => new KeyValuePair<string, object>(
@@ -342,8 +346,10 @@ namespace JACKPOT.DAL
                     }
                 }
             }
-            catch (Exception)
-            { }
+            catch (Exception ex)
+            {
+                MessageBox.Show("Error Ocuured while getting Result." + ex.Message);
+            }
 
             return _ResponseResultList;
         }
