@@ -126,14 +126,14 @@ Public Class ClsAPI
 
             ElseIf HTTPMethod = HTTP_Methods.POST_Method Then
                 Dim request As HttpWebRequest = CType(WebRequest.Create(APIEndpoint), HttpWebRequest)
-                Dim appliURLncationType As String = "application/x-www-form-urlencoded"
-                Dim cookieClearCountainer As New CookieContainer
+                Dim contentType As String = "application/x-www-form-urlencoded"
+                Dim cookieContainer As New CookieContainer
 
-                request.CookieContainer = cookieClearCountainer
+                request.CookieContainer = cookieContainer
 
                 request.Method = "POST"
                 request.UserAgent = userAgent
-                request.ContentType = appliURLncationType
+                request.ContentType = contentType
 
                 Dim encoding As New UTF8Encoding()
                 Dim byteData As Byte() = encoding.GetBytes(parameters)
@@ -146,11 +146,11 @@ Public Class ClsAPI
 
                 Dim myUri As Uri = New Uri("http://api-portal.example")
 
-                Dim CookieColection As CookieCollection
+                Dim Cookies As CookieCollection
 
                 Dim response As HttpWebResponse = CType(request.GetResponse(), HttpWebResponse)
 
-                CookieColection = cookieClearCountainer.GetCookies(myUri)
+                Cookies = cookieContainer.GetCookies(myUri)
 
                 If response.StatusCode <> HttpStatusCode.OK Then
                     Prp_LastError = "HTTP " & HTTPMethod.ToString.Replace("_", " ") & " Requst Failed, HTTP Response Code: " & response.StatusCode
@@ -319,7 +319,6 @@ Public Class ClsAPI
         API_Response = CallAPI(API_DOMAIN & time_endpoint, HTTP_Methods.GET_Method, parameters)
 
         Dim JSON As JObject = JObject.Parse(API_Response)
-        JSON = JObject.Parse(API_Response)
 
         API_Reponse_Valid = Validate_API_Response(API_Response, JSON)
 
@@ -349,8 +348,6 @@ Public Class ClsAPI
         API_Response = CallAPI(userdetail_endpoint, HTTP_Methods.POST_Method, parameters)
 
         Dim JSON As JObject = JObject.Parse(API_Response)
-
-        JSON = JObject.Parse(API_Response)
 
         API_Reponse_Valid = Validate_API_Response(API_Response, JSON)
 
@@ -398,8 +395,6 @@ Public Class ClsAPI
             API_Response = CallAPI(API_DOMAIN & Getgameoptionendpoint, HTTP_Methods.GET_Method, parameters)
 
             Dim JSON As JObject = JObject.Parse(API_Response)
-
-            JSON = JObject.Parse(API_Response)
 
             API_Reponse_Valid = Validate_API_Response(API_Response, JSON)
             If API_Reponse_Valid = True Then
@@ -502,7 +497,7 @@ Public Class ClsAPI
     Public Function Login_OBSL(Usernamer As String, Password As String) As Boolean
         Dim success As Boolean = False
         Dim UserAgent As String = "JackPot/1.0"
-        Dim appliURLncationType As String = "application/x-www-form-urlencoded"
+        Dim contentType As String = "application/x-www-form-urlencoded"
         Dim LoginToken As String = "YOUR_LOGIN_TOKEN"
         Dim DeviceID As String = "YOUR_DEVICE_ID"
         Dim endpoint As String = "https://www.games-hub.example/api/LoginAPI.php"
@@ -518,7 +513,7 @@ Public Class ClsAPI
             Dim request As HttpWebRequest = CType(WebRequest.Create(endpoint), HttpWebRequest)
 
             request.Method = "POST"
-            request.ContentType = appliURLncationType
+            request.ContentType = contentType
             request.UserAgent = UserAgent
             request.Headers.Add("LoginToken", LoginToken)
 
@@ -615,7 +610,7 @@ Public Class ClsAPI
 
         Dim success As Boolean = False
         Dim UserAgent As String = "JackPot/1.0"
-        Dim appliURLncationType As String = "application/x-www-form-urlencoded"
+        Dim contentType As String = "application/x-www-form-urlencoded"
         Dim LoginToken As String = "YOUR_LIFETIME_LOGIN_TOKEN"
         Dim DeviceID As String
         Dim endpoint As String = "https://www.games-hub.example/api/LoginAPILifetime.php"
@@ -629,7 +624,7 @@ Public Class ClsAPI
             Dim request As HttpWebRequest = CType(WebRequest.Create(endpoint), HttpWebRequest)
 
             request.Method = "POST"
-            request.ContentType = appliURLncationType
+            request.ContentType = contentType
             request.UserAgent = UserAgent
             request.Headers.Add("LoginToken", LoginToken)
 
@@ -887,11 +882,11 @@ Public Class ClsAPI
             End If
 
             Dim i As Integer = 1
-            Dim json2 As Newtonsoft.Json.Linq.JArray = JSON.SelectToken("bar")
+            Dim Bars As Newtonsoft.Json.Linq.JArray = JSON.SelectToken("bar")
 
 
-            If json2.Count > 0 Then
-                For Each items As JToken In json2
+            If Bars.Count > 0 Then
+                For Each items As JToken In Bars
                     Barcode = Barcode & items.SelectToken(i.ToString).ToString & ","
 
                     If items.SelectToken("gst_" & i.ToString) Is Nothing Then
@@ -1180,7 +1175,7 @@ Public Class ClsAPI
 
         Dim success As Boolean = False
         Dim userAgent As String = "JackPot/1.0"
-        Dim appliURLncationType As String = "application/x-www-form-urlencoded"
+        Dim contentType As String = "application/x-www-form-urlencoded"
         Dim GameToken As String = "YOUR_GAME_TOKEN"
         Dim endpoint As String = "https://www.games-hub.example/api/GameListAPI.php"
         Dim parameters As String
@@ -1191,7 +1186,7 @@ Public Class ClsAPI
             Dim request As HttpWebRequest = CType(WebRequest.Create(endpoint), HttpWebRequest)
 
             request.Method = "POST"
-            request.ContentType = appliURLncationType
+            request.ContentType = contentType
             request.UserAgent = userAgent
             request.Headers.Add("GameToken", GameToken)
 
