@@ -232,13 +232,9 @@ Public Class FrmBetDetail
 
         If Response Is Nothing Then Return False
         If Response.Length > 0 Then
-            ' Each entry inserts one row at index 0, ahead of the grid's empty new row. Each row i
+            ' One row for each entry is inserted at index 0, ahead of the grid's empty new row. Row i
             ' then gets Response(i).
-            If Response.Length > 1 Then
-                DgvBetDetail.Rows.Insert(LBound(Response), Response.Length)
-            Else
-                DgvBetDetail.Rows.Insert(LBound(Response), Response.Length)
-            End If
+            DgvBetDetail.Rows.Insert(LBound(Response), Response.Length)
             For i As Integer = LBound(Response) To UBound(Response)
                 DgvBetDetail(0, i).Value = Response(i).Time
                 DgvBetDetail(1, i).Value = Response(i).Barcode
