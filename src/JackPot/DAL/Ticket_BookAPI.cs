@@ -78,7 +78,7 @@ namespace JACKPOT.DAL
                     // Write the data to the request stream.
                     dataStream.Write(byteArray, 0, byteArray.Length);
                 }
-                using (StreamReader reader = new StreamReader(((HttpWebResponse)request.GetResponse()).GetResponseStream()))
+                using (StreamReader reader = new StreamReader(request.GetResponse().GetResponseStream()))
                 {
                     user = Newtonsoft.Json.JsonConvert.DeserializeObject<User>(reader.ReadToEnd());
                 }
@@ -225,7 +225,7 @@ namespace JACKPOT.DAL
                                     .ToString())
                                     .Descendants().OfType<JProperty>().Select(p => new KeyValuePair<string, object>(
                                         p.Path,
-                                        ((p.Value.Type) == JTokenType.Array || (p.Value.Type) == JTokenType.Object) ? null : p.Value
+                                        p.Value.Type == JTokenType.Array || p.Value.Type == JTokenType.Object ? null : p.Value
                                     ));
                                 int i = 0;
                                 foreach (var p in properties)
@@ -288,20 +288,20 @@ namespace JACKPOT.DAL
                 HttpWebRequest request = (HttpWebRequest)WebRequest.Create(Global.APIURL + "getResultbysession.php?sessionnn=" + EscapeQueryValue(id) + "&ret_id=" + EscapeQueryValue(ret_id));
                 request.Method = "GET";
                 request.KeepAlive = false;
-                ResultBySessionDate _GetResultByDateList;
+                ResultBySessionDate _GetResultBySessionList;
                 using (var response = request.GetResponse())
                 {
                     using (var reader = new StreamReader(response.GetResponseStream()))
                     {
                         Content = reader.ReadToEnd();
                         JavaScriptSerializer js = new JavaScriptSerializer();
-                        _GetResultByDateList = js.Deserialize<ResultBySessionDate>(Content);
+                        _GetResultBySessionList = js.Deserialize<ResultBySessionDate>(Content);
                     }
                     // Unlike GetResultByDate there is no null check here. A null body or null data
                     // throws, and the method shows the error and returns an empty list.
-                    for (int Index = 0; Index < _GetResultByDateList.data.Count(); Index++)
+                    for (int Index = 0; Index < _GetResultBySessionList.data.Count(); Index++)
                     {
-                        DataResult Item = _GetResultByDateList.data[Index];
+                        DataResult Item = _GetResultBySessionList.data[Index];
                         string Result = "";
                         string Multiple = "";
                         if (Item.data != null)
@@ -309,11 +309,11 @@ namespace JACKPOT.DAL
                             // Same flattening as in GetResultByDate. A throw here lands in the
                             // catch, which shows it. The caller then gets only the rows built
                             // before it.
-                            var properties = JObject.Parse(JArray.Parse(JsonConvert.SerializeObject(_GetResultByDateList.data[Index].data))[0]
+                            var properties = JObject.Parse(JArray.Parse(JsonConvert.SerializeObject(_GetResultBySessionList.data[Index].data))[0]
                                    .ToString())
                                    .Descendants().OfType<JProperty>().Select(p => new KeyValuePair<string, object>(
                                        p.Path,
-                                       ((p.Value.Type) == JTokenType.Array || (p.Value.Type) == JTokenType.Object) ? null : p.Value
+                                       p.Value.Type == JTokenType.Array || p.Value.Type == JTokenType.Object ? null : p.Value
                                    ));
                             int i = 0;
                             foreach (var p in properties)
@@ -486,7 +486,7 @@ namespace JACKPOT.DAL
         /// </summary>
         public static List<PrintBarCode> PrintBarocdeDetails(string BarCode)
         {
-            List<PrintBarCode> _ITEM = null;
+            List<PrintBarCode> _ticketNumbers = null;
             try
             {
                 ServicePointManager.ServerCertificateValidationCallback += (sender, cert, chain, sslPolicyErrors) => sslPolicyErrors == SslPolicyErrors.None;
@@ -500,7 +500,7 @@ namespace JACKPOT.DAL
                 {
                     using (var reader = new StreamReader(response.GetResponseStream()))
                     {
-                        _ITEM = JsonConvert.DeserializeObject<List<PrintBarCode>>(reader.ReadToEnd());
+                        _ticketNumbers = JsonConvert.DeserializeObject<List<PrintBarCode>>(reader.ReadToEnd());
                     }
                 }
             }
@@ -509,7 +509,7 @@ namespace JACKPOT.DAL
                 MessageBox.Show("Error occured while getting ticket number." + ex.Message);
             }
 
-            return _ITEM;
+            return _ticketNumbers;
         }
 
         /// <summary>
@@ -576,7 +576,7 @@ namespace JACKPOT.DAL
         /// </summary>
         public static List<CancelTicket> CancelTicket(string Orderid)
         {
-            List<CancelTicket> _transactionlist = null;
+            List<CancelTicket> _cancelTickets = null;
             try
             {
                 ServicePointManager.ServerCertificateValidationCallback += (sender, cert, chain, sslPolicyErrors) => sslPolicyErrors == SslPolicyErrors.None;
@@ -591,7 +591,7 @@ namespace JACKPOT.DAL
                 {
                     using (var reader = new StreamReader(response.GetResponseStream()))
                     {
-                        _transactionlist = JsonConvert.DeserializeObject<List<CancelTicket>>(reader.ReadToEnd());
+                        _cancelTickets = JsonConvert.DeserializeObject<List<CancelTicket>>(reader.ReadToEnd());
                     }
                 }
             }
@@ -600,7 +600,7 @@ namespace JACKPOT.DAL
                 MessageBox.Show("Error occured while getting transaction details." + ex.Message);
             }
 
-            return _transactionlist;
+            return _cancelTickets;
         }
 
         public static string GetBalance(string id)
@@ -631,7 +631,7 @@ namespace JACKPOT.DAL
             // arrives: "1" turns it on, and any other value, null included, turns it off.
             if (bal != null && bal.bal != null)
             {
-                Global.IsShowDummyReport = bal.dummy_report == "1" ? true : false;
+                Global.IsShowDummyReport = bal.dummy_report == "1";
                 return bal.bal;
             }
             return "0";
@@ -643,7 +643,7 @@ namespace JACKPOT.DAL
         /// </summary>
         public static ChangePasword ChangePassword(string id, string OldPass, string NewPass, string C_NewPass)
         {
-            ChangePasword user = new ChangePasword();
+            ChangePasword changePassword = new ChangePasword();
             try
             {
                 ServicePointManager.ServerCertificateValidationCallback += (sender, cert, chain, sslPolicyErrors) => sslPolicyErrors == SslPolicyErrors.None;
@@ -669,9 +669,9 @@ namespace JACKPOT.DAL
                     // Write the data to the request stream.
                     dataStream.Write(byteArray, 0, byteArray.Length);
                 }
-                using (StreamReader reader = new StreamReader(((HttpWebResponse)request.GetResponse()).GetResponseStream()))
+                using (StreamReader reader = new StreamReader(request.GetResponse().GetResponseStream()))
                 {
-                    user = Newtonsoft.Json.JsonConvert.DeserializeObject<ChangePasword>(reader.ReadToEnd());
+                    changePassword = Newtonsoft.Json.JsonConvert.DeserializeObject<ChangePasword>(reader.ReadToEnd());
                 }
 
             }
@@ -679,7 +679,7 @@ namespace JACKPOT.DAL
             {
                 MessageBox.Show("Error Occured while login! Please try again.\n" + ex.Message);
             }
-            return user;
+            return changePassword;
         }
 
         /// <summary>
