@@ -163,7 +163,6 @@ namespace JACKPOT
                 List<Data2> Data2 = new List<Data2>();
                 List<Data3> Data3 = new List<Data3>();
                 List<Data4> Data4 = new List<Data4>();
-                string Sid = Global._GlobalUserId;
                 Microsoft.Reporting.WebForms.LocalReport report = new Microsoft.Reporting.WebForms.LocalReport();
                 Microsoft.Reporting.WebForms.ReportDataSource reportDataSource = new Microsoft.Reporting.WebForms.ReportDataSource();
                 Microsoft.Reporting.WebForms.ReportDataSource reportDataSource1 = new Microsoft.Reporting.WebForms.ReportDataSource();
@@ -388,7 +387,7 @@ namespace JACKPOT
                     }
                     // The property path, which is the plain name for a top-level property, becomes
                     // the barcode id.
-                    string bId = row.Key.ToString();
+                    string bId = row.Key;
                     string barc = row.Value.ToString();
                     BarCode barCode = new BarCode()
                     {
